@@ -939,10 +939,11 @@ Public Class Matrix
     End Function
 
     ''' <summary>
-    ''' Multiplicative form over k factors (n + 1 - i) / i, for example C(6, 2) = 6/1 · 5/2 =
-    ''' 15. SelectCount 0 is taken as "all" and returns 1, the same value as C(n, 0). It raises
-    ''' the same errors as the Integer overload. Integer arguments resolve to the recursive
-    ''' overload; Decimal arguments resolve to this one.
+    ''' Multiplicative form: step i multiplies by (n + 1 - i), then divides by i, so every partial
+    ''' result is the whole number C(n, i), for example C(6, 2) = 6 · 5 / 2 = 15. SelectCount 0
+    ''' is taken as "all" and returns 1, the same value as C(n, 0). It raises the same errors as
+    ''' the Integer overload. Integer arguments resolve to the recursive overload; Decimal
+    ''' arguments resolve to this one.
     ''' </summary>
     Public Shared Function Combination( _
             ByVal AllNumberCount As Decimal, _
@@ -966,7 +967,7 @@ Public Class Matrix
         End If
 
         For I = 1 To CInt(SelectCount)
-            result *= (AllNumberCount + 1 - I) / I
+            result = result * (AllNumberCount + 1 - I) / I
         Next I
         Combination = result
     End Function
