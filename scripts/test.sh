@@ -9,5 +9,6 @@ if [ -z "$DISPLAY" ]; then
     [ -e /tmp/.X11-unix/X99 ] || { Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 & sleep 2; }
 fi
 dotnet build tests/BravilixMatrixer.Tests.vbproj -nologo -v q
+dotnet build examples/Wheel/Wheel.vbproj -nologo -v q
 packages=$(dotnet nuget locals global-packages --list | sed 's/^global-packages: //')
 mono "$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" tests/bin/Debug/net48/BravilixMatrixer.Tests.dll
