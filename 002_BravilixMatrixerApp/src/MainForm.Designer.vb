@@ -67,6 +67,7 @@ Partial Class MainForm
         Me.ツールToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.オプションToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.印刷位置合わせ用PDF作成PToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ファイル生成GToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ヘルプToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.バージョン情報ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FolderBrowserDialog1 = New System.Windows.Forms.FolderBrowserDialog()
@@ -453,7 +454,7 @@ Partial Class MainForm
         '
         'ツールToolStripMenuItem
         '
-        Me.ツールToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.オプションToolStripMenuItem, Me.印刷位置合わせ用PDF作成PToolStripMenuItem})
+        Me.ツールToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.オプションToolStripMenuItem, Me.印刷位置合わせ用PDF作成PToolStripMenuItem, Me.ファイル生成GToolStripMenuItem})
         Me.ツールToolStripMenuItem.Name = "ツールToolStripMenuItem"
         Me.ツールToolStripMenuItem.Size = New System.Drawing.Size(74, 22)
         Me.ツールToolStripMenuItem.Text = "ツール(&T)"
@@ -469,6 +470,12 @@ Partial Class MainForm
         Me.印刷位置合わせ用PDF作成PToolStripMenuItem.Name = "印刷位置合わせ用PDF作成PToolStripMenuItem"
         Me.印刷位置合わせ用PDF作成PToolStripMenuItem.Size = New System.Drawing.Size(236, 22)
         Me.印刷位置合わせ用PDF作成PToolStripMenuItem.Text = "印刷位置合わせ用PDF作成(&P)"
+        '
+        'ファイル生成GToolStripMenuItem
+        '
+        Me.ファイル生成GToolStripMenuItem.Name = "ファイル生成GToolStripMenuItem"
+        Me.ファイル生成GToolStripMenuItem.Size = New System.Drawing.Size(236, 22)
+        Me.ファイル生成GToolStripMenuItem.Text = "ファイル生成(&G)..."
         '
         'ヘルプToolStripMenuItem
         '
@@ -689,6 +696,7 @@ Partial Class MainForm
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents 印刷位置合わせ用PDF作成PToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ファイル生成GToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Matrixフィルター作成ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Button2 As System.Windows.Forms.Button
 

@@ -625,4 +625,9 @@ Partial Public Class MainForm
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
         Matrixフィルター作成ToolStripMenuItem.PerformClick()
     End Sub
+
+    Private Sub ファイル生成GToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ファイル生成GToolStripMenuItem.Click
+        CreateForm.ShowDialog(Me)
+        Me.Number_CheckedChanged(Nothing, Nothing)
+    End Sub
 End Class
