@@ -466,7 +466,11 @@ Partial Public Class MainForm
                     Exit Sub
             End Select
         End If
-        MessageBox.Show("未作成機能:TODO")
+        For Each box In NumberBox
+            box.Checked = False
+        Next
+        ListView1.Items.Clear()
+        FileName = ""
         IsModified = False
     End Sub
     Private Function ModifiCheck() As DialogResult
