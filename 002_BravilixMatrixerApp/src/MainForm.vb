@@ -372,9 +372,9 @@ Partial Public Class MainForm
                 NumberBox(i).Checked = xmlDoc.Checks(i)
             Next
             NumericUpDown1.Value = xmlDoc.Nums(0)
+            NumericUpDown4.Value = xmlDoc.Nums(3)
             NumericUpDown2.Value = xmlDoc.Nums(1)
             NumericUpDown3.Value = xmlDoc.Nums(2)
-            NumericUpDown4.Value = xmlDoc.Nums(3)
         Else
             Throw New Exception("ファイルがありません。")
         End If
