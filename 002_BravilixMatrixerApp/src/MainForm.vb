@@ -78,7 +78,7 @@ Partial Public Class MainForm
         ' Each ticket costs 200. With 15 tickets and a budget of 2000, 10 tickets fit for 2000 and
         ' 5 are over. All 15 would cost 3000, which is 1000 over budget.
         If (NumericUpDown1.Value < vol * 200) Then
-            ToolStripStatusLabel2.Text = String.Format("{5}件／{4:#,##0}円（{0}件中予算外が{2}件、全件買うと{1:#,##0}円必要で、{3:#,##0}円の予算オーバーです）", vol, vol * 200, vol - CLng(NumericUpDown1.Value) \ 200, vol * 200 - NumericUpDown1.Value, CLng(NumericUpDown1.Value) \ 200 * 200, CLng(NumericUpDown1.Value) \ 200)
+            ToolStripStatusLabel2.Text = String.Format("{5}件／{4:#,##0}円（{0}件中予算外が{2}件、全件買うと{1:#,##0}円必要で、{3:#,##0}円の予算オーバーです）", vol, vol * 200, vol - CLng(NumericUpDown1.Value) \ 200, vol * 200 - NumericUpDown1.Value, (CLng(NumericUpDown1.Value) \ 200) * 200, CLng(NumericUpDown1.Value) \ 200)
         Else
             ToolStripStatusLabel2.Text = String.Format("{0}件／{1:#,##0}円", vol, vol * 200)
         End If
