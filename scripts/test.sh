@@ -1,6 +1,6 @@
 #!/usr/bin/env bash
 # Builds everything and runs the tests under Mono, on the display in DISPLAY or on a new Xvfb.
-# Exits non-zero when a build step or a test fails.
+# Exits non-zero when a build step or a test fails, or when the tests hang for half an hour.
 set -e
 cd "$(dirname "$0")/.."
 source scripts/setup.sh
@@ -11,4 +11,4 @@ fi
 dotnet build tests/BravilixMatrixer.Tests.vbproj -nologo -v q
 dotnet build examples/Wheel/Wheel.vbproj -nologo -v q
 packages=$(dotnet nuget locals global-packages --list | sed 's/^global-packages: //')
-mono "$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" tests/bin/Debug/net48/BravilixMatrixer.Tests.dll
+timeout 1800 mono "$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" tests/bin/Debug/net48/BravilixMatrixer.Tests.dll

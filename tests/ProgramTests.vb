@@ -10,7 +10,7 @@ Public Class ProgramTests
         Dim f = StartMainForm("")
         Try
             Assert.Equal(43, f.FlowLayoutPanel1.Controls.OfType(Of CheckBox).Count())
-            Assert.Equal("43", f.FlowLayoutPanel1.Controls(42).Text)
+            Assert.Equal("43", NumberBox(f, 43).Text)
             Assert.Equal(Path.GetFullPath(DataFolder()), Path.GetFullPath(AppMy.MySettings.Default.FilterPath.Replace("\", "/")))
         Finally
             CloseMainForm(f)
@@ -22,12 +22,8 @@ Public Class ProgramTests
         Dim f = StartMainForm()
         Dim about = AppMy.MyProject.Forms.AboutDialog
         Dim version As String = Nothing
-        AddHandler about.Shown, Sub()
-                                    version = about.LabelVersion.Text
-                                    about.OKButton.PerformClick()
-                                End Sub
         Try
-            f.バージョン情報ToolStripMenuItem.PerformClick()
+            WhileShown(about, AddressOf f.バージョン情報ToolStripMenuItem.PerformClick, Sub() version = about.LabelVersion.Text)
             Assert.Contains(GetType(Bravilix.Matrixer.App.MainForm).Assembly.GetName().Version.ToString(), version)
         Finally
             CloseMainForm(f)
@@ -36,30 +32,25 @@ Public Class ProgramTests
 
     <Fact>
     Sub PreviewAndPrintShowsOneRowPerListedTicket()
-        Dim dir = Path.Combine(Path.GetTempPath(), "BravilixTests", Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(dir)
+        Dim dir = NewFolder()
         ' Checked numbers 03 07 12 20 25 31 43; ticket bits count from the lowest checked number.
-        Dim picked = {3, 7, 12, 20, 25, 31, 43}
         Dim tickets As New List(Of UInt32) From {&H3FUI, &H7EUI}
         Dim m As New Bravilix.Matrixer.Matrix32(7, 6, 5, 3)
         m.SaveToBinaryFile(tickets, Path.Combine(dir, "Data.6.7.5.3.MatrixResult"))
         Dim f = StartMainForm(dir)
-        Dim rows As New List(Of Integer())
         Dim pf = AppMy.MyProject.Forms.PrintForm
-        AddHandler pf.Shown, Sub()
-                                 For Each r As DataRow In pf.LOTO6Pattern.Rows
-                                     rows.Add(Enumerable.Range(1, 43).Where(Function(n) CBool(r(n - 1))).ToArray())
-                                 Next
-                                 pf.Close()
-                             End Sub
+        Dim rows As New List(Of Integer())
         Try
             SetCounts(f, 6, 5, 3)
-            For Each n In picked
-                CType(f.FlowLayoutPanel1.Controls(n - 1), CheckBox).Checked = True
-            Next
+            Tick(f, 3, 7, 12, 20, 25, 31, 43)
             f.Button10.PerformClick()
             Assert.Equal(2, f.ListView1.Items.Count)
-            f.印刷ToolStripMenuItem.PerformClick()
+            WhileShown(pf, AddressOf f.印刷ToolStripMenuItem.PerformClick,
+                       Sub()
+                           For Each r As DataRow In pf.LOTO6Pattern.Rows
+                               rows.Add(Enumerable.Range(1, 43).Where(Function(n) CBool(r(n - 1))).ToArray())
+                           Next
+                       End Sub)
             Assert.Equal({New Integer() {3, 7, 12, 20, 25, 31}, New Integer() {7, 12, 20, 25, 31, 43}}, rows.ToArray())
         Finally
             CloseMainForm(f)

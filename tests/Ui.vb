@@ -3,7 +3,7 @@ Imports AppMy = Bravilix.Matrixer.App.My
 
 ''' <summary>
 ''' Drives the program's forms as a user does, under Mono's Windows Forms: forms come from the
-''' program's own My.Forms, and message boxes are answered from a timer.
+''' program's own My.Forms, and message boxes and file dialogs are answered from a timer.
 ''' </summary>
 Module Ui
     Private ReadOnly Answering As New List(Of Timer)
@@ -15,15 +15,17 @@ Module Ui
         Return Path.Combine(Path.GetDirectoryName(GetType(Bravilix.Matrixer.App.MainForm).Assembly.Location), "Data")
     End Function
 
+    Function NewFolder() As String
+        Dim dir = Path.Combine(Path.GetTempPath(), "BravilixTests", Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Return dir
+    End Function
+
     ''' <summary>
     ''' Shows MainForm as My.Application makes it, with FilterPath pointing at an empty folder.
     ''' </summary>
     Function StartMainForm(Optional filterPath As String = Nothing) As Bravilix.Matrixer.App.MainForm
-        If filterPath Is Nothing Then
-            filterPath = Path.Combine(Path.GetTempPath(), "BravilixTests", Guid.NewGuid().ToString("N"))
-            Directory.CreateDirectory(filterPath)
-        End If
-        AppMy.MySettings.Default.FilterPath = filterPath
+        AppMy.MySettings.Default.FilterPath = If(filterPath, NewFolder())
         Dim f = AppMy.MyProject.Forms.MainForm
         f.Show()
         Application.DoEvents()
@@ -39,6 +41,16 @@ Module Ui
         f.NumericUpDown3.Value = match
     End Sub
 
+    Function NumberBox(f As Bravilix.Matrixer.App.MainForm, number As Integer) As CheckBox
+        Return CType(f.FlowLayoutPanel1.Controls(number - 1), CheckBox)
+    End Function
+
+    Sub Tick(f As Bravilix.Matrixer.App.MainForm, ParamArray numbers() As Integer)
+        For Each n In numbers
+            NumberBox(f, n).Checked = True
+        Next
+    End Sub
+
     ''' <summary>
     ''' Closes MainForm without the save prompt, so the next StartMainForm makes a new one.
     ''' </summary>
@@ -50,7 +62,7 @@ Module Ui
     End Sub
 
     ''' <summary>
-    ''' Stops the answers still waiting for a message box that never opened.
+    ''' Stops the answers still waiting for a box that never opened.
     ''' </summary>
     Sub StopAnswering()
         For Each t In Answering
@@ -60,21 +72,23 @@ Module Ui
     End Sub
 
     ''' <summary>
-    ''' Clicks the button with this text on the next message box that opens. Returns the list of
-    ''' texts the box showed, filled once it is answered.
+    ''' Clicks the button with this text on the next message box or file dialog that shows one.
+    ''' Returns what the box showed (a message box's text, a dialog's title), filled once answered.
     ''' </summary>
-    Function AnswerNext(buttonText As String) As List(Of String)
+    Function AnswerNext(buttonText As String, Optional before As Action = Nothing) As List(Of String)
         Dim shown As New List(Of String)
         Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick,
             Sub()
                 For Each f In Application.OpenForms.Cast(Of Form).ToList()
-                    If f.GetType().Name <> "MessageBoxForm" Then Continue For
+                    If f.GetType().Name <> "MessageBoxForm" AndAlso f.GetType().Name <> "DialogForm" Then Continue For
+                    Dim b = Buttons(f).FirstOrDefault(Function(x) x.Text = buttonText)
+                    If b Is Nothing Then Continue For
                     t.Stop()
-                    shown.Add(f.Text)
-                    For Each b In f.Controls.OfType(Of Button).ToList()
-                        If b.Text = buttonText Then b.PerformClick()
-                    Next
+                    Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                    shown.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
+                    If before IsNot Nothing Then before()
+                    b.PerformClick()
                     Exit For
                 Next
             End Sub
@@ -82,4 +96,29 @@ Module Ui
         t.Start()
         Return shown
     End Function
+
+    Private Function Buttons(c As Control) As IEnumerable(Of Button)
+        Return c.Controls.OfType(Of Button).Concat(c.Controls.Cast(Of Control).SelectMany(Function(x) Buttons(x)))
+    End Function
+
+    ''' <summary>
+    ''' Runs open, which shows form modally, and act on the form once it is shown; then closes
+    ''' it, and disposes it so that no finalizer touches it after the tests.
+    ''' </summary>
+    Sub WhileShown(form As Form, open As Action, act As Action)
+        Dim shown As EventHandler = Sub()
+                                        Try
+                                            act()
+                                        Finally
+                                            form.Close()
+                                        End Try
+                                    End Sub
+        AddHandler form.Shown, shown
+        Try
+            open()
+        Finally
+            RemoveHandler form.Shown, shown
+            form.Dispose()
+        End Try
+    End Sub
 End Module
