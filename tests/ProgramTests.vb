@@ -18,6 +18,21 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Sub StartWithNoFolderAsksForOneAndClosesWhenNoneIsGiven()
+        If Directory.Exists(DataFolder()) Then Directory.Delete(DataFolder(), True)
+        Dim message As List(Of String) = Nothing
+        Dim dialog = AnswerNext("Cancel", Sub() message = AnswerNext("OK"))
+        Dim f = StartMainForm("")
+        Try
+            Assert.Single(dialog)
+            Assert.Equal({"保存先設定をしてから使用してください。終了します。"}, message)
+            Assert.True(f.IsDisposed)
+        Finally
+            StopAnswering()
+        End Try
+    End Sub
+
+    <Fact>
     Sub HelpOpensAboutDialogWithTheVersion()
         Dim f = StartMainForm()
         Dim about = AppMy.MyProject.Forms.AboutDialog
