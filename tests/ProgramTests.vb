@@ -71,4 +71,38 @@ Public Class ProgramTests
             CloseMainForm(f)
         End Try
     End Sub
+
+    <Fact>
+    Sub AlignmentSheetShowsFiveRowsWithEveryNumberMarked()
+        Dim f = StartMainForm()
+        Dim pf = AppMy.MyProject.Forms.PrintForm
+        Dim marks As New List(Of Boolean)
+        Dim rows = 0
+        Try
+            WhileShown(pf, AddressOf f.印刷位置合わせ用PDF作成PToolStripMenuItem.PerformClick,
+                       Sub()
+                           rows = pf.LOTO6Pattern.Rows.Count
+                           marks.AddRange(pf.LOTO6Pattern.Rows.Cast(Of DataRow).SelectMany(Function(r) r.ItemArray.Cast(Of Boolean)))
+                       End Sub)
+            Assert.Equal(5, rows)
+            Assert.Equal(5 * 43, marks.Count)
+            Assert.All(marks, Sub(m) Assert.True(m))
+        Finally
+            CloseMainForm(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Sub LoweringACountPullsTheCountsBelowItDown()
+        Dim f = StartMainForm()
+        Try
+            SetCounts(f, 6, 5, 3)
+            f.NumericUpDown4.Value = 4
+            Assert.Equal({4D, 4D, 3D}, {f.NumericUpDown4.Value, f.NumericUpDown2.Value, f.NumericUpDown3.Value})
+            f.NumericUpDown2.Value = 2
+            Assert.Equal({2D, 2D}, {f.NumericUpDown2.Value, f.NumericUpDown3.Value})
+        Finally
+            CloseMainForm(f)
+        End Try
+    End Sub
 End Class
