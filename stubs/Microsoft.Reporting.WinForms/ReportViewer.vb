@@ -20,21 +20,17 @@ Public Class LocalReport
     Public ReadOnly Property DataSources As New List(Of ReportDataSource)
 
     ''' <summary>
-    ''' The DataSet names that the report definition declares, read from the resource of that name
-    ''' in whichever loaded assembly holds it.
+    ''' The name of the first DataSet that the report definition declares, read from the resource
+    ''' of that name in whichever loaded assembly holds it.
     ''' </summary>
-    Friend Function DataSetNames() As List(Of String)
+    Friend Function DataSetName() As String
         For Each asm In AppDomain.CurrentDomain.GetAssemblies()
             If asm.IsDynamic Then Continue For
             Using s = asm.GetManifestResourceStream(ReportEmbeddedResource)
                 If s Is Nothing Then Continue For
                 Dim doc As New System.Xml.XmlDocument()
                 doc.Load(s)
-                Dim names As New List(Of String)
-                For Each ds As System.Xml.XmlElement In doc.GetElementsByTagName("DataSet")
-                    names.Add(ds.GetAttribute("Name"))
-                Next
-                Return names
+                Return CType(doc.GetElementsByTagName("DataSet")(0), System.Xml.XmlElement).GetAttribute("Name")
             End Using
         Next
         Throw New System.IO.FileNotFoundException("The report definition '" & ReportEmbeddedResource & "' was not found.")
@@ -48,22 +44,23 @@ Public Class ReportViewer
     Private ReadOnly ErrorText As New Label With {.Dock = DockStyle.Fill, .Visible = False}
 
     Public ReadOnly Property LocalReport As New LocalReport
-    Public ReadOnly Property DisplayMode As DisplayMode
 
     Public Sub New()
         Controls.Add(Grid)
         Controls.Add(ErrorText)
     End Sub
 
+    ''' <summary>
+    ''' A grid has no print layout, so the mode changes nothing here.
+    ''' </summary>
     Public Sub SetDisplayMode(ByVal mode As DisplayMode)
-        _DisplayMode = mode
     End Sub
 
     ''' <summary>
     ''' Shows the rows of the data source named by the report's first DataSet as they are now.
     ''' </summary>
     Public Sub RefreshReport()
-        Dim name = LocalReport.DataSetNames()(0)
+        Dim name = LocalReport.DataSetName()
         Dim source = LocalReport.DataSources.Find(Function(d) d.Name = name)
         Grid.DataSource = Nothing
         If source Is Nothing Then
