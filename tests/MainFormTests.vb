@@ -204,16 +204,9 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Sub DataPathSetsAndSavesFilterPath()
-        Dim f = StartMainForm()
+    Sub DataPathIsSavedForTheNextStart()
         Dim chosen = NewFolder()
-        Try
-            AnswerNext("OK", Sub() f.FolderBrowserDialog1.SelectedPath = chosen)
-            f.オプションToolStripMenuItem.PerformClick()
-            AppMy.MySettings.Default.Reload()
-            Assert.Equal(chosen, AppMy.MySettings.Default.FilterPath)
-        Finally
-            CloseMainForm(f)
-        End Try
+        RunProgram(AddressOf ChooseDataPathAndQuit, chosen)
+        Assert.Equal(chosen, RunProgram(AddressOf NoteDataPathAndQuit))
     End Sub
 End Class

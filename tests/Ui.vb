@@ -121,4 +121,58 @@ Module Ui
             form.Dispose()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Starts the program's exe as scripts/start.sh does, with a Data folder beside it, in a new
+    ''' application domain that reads the exe's own configuration and user settings; driver is run
+    ''' there first. Returns the FilterPath that the driver noted, if any.
+    ''' </summary>
+    Function RunProgram(driver As CrossAppDomainDelegate, Optional chosen As String = Nothing) As String
+        Dim exe = New Uri(GetType(Bravilix.Matrixer.App.MainForm).Assembly.CodeBase).LocalPath
+        Directory.CreateDirectory(Path.Combine(Path.GetDirectoryName(exe), "Data"))
+        Dim domain = AppDomain.CreateDomain(Path.GetFileName(exe), Nothing,
+            New AppDomainSetup With {.ApplicationBase = Path.GetDirectoryName(exe), .ConfigurationFile = exe & ".config"})
+        Try
+            domain.SetData("chosen", chosen)
+            domain.DoCallBack(driver)
+            domain.ExecuteAssembly(exe)
+            Return CStr(domain.GetData("FilterPath"))
+        Finally
+            AppDomain.Unload(domain)
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' In the program's domain: once MainForm is shown, sets データパス指定 to the chosen folder and
+    ''' quits by 終了.
+    ''' </summary>
+    Sub ChooseDataPathAndQuit()
+        WhenMainFormShown(Sub(f)
+                              AnswerNext("OK", Sub() f.FolderBrowserDialog1.SelectedPath = CStr(AppDomain.CurrentDomain.GetData("chosen")))
+                              f.オプションToolStripMenuItem.PerformClick()
+                              f.終了ToolStripMenuItem.PerformClick()
+                          End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' In the program's domain: once MainForm is shown, notes the FilterPath that the start took
+    ''' and quits by 終了.
+    ''' </summary>
+    Sub NoteDataPathAndQuit()
+        WhenMainFormShown(Sub(f)
+                              AppDomain.CurrentDomain.SetData("FilterPath", AppMy.MySettings.Default.FilterPath)
+                              f.終了ToolStripMenuItem.PerformClick()
+                          End Sub)
+    End Sub
+
+    Private Sub WhenMainFormShown(act As Action(Of Bravilix.Matrixer.App.MainForm))
+        Dim acted = False
+        AddHandler Application.Idle,
+            Sub()
+                Dim f = Application.OpenForms.OfType(Of Bravilix.Matrixer.App.MainForm).FirstOrDefault()
+                If acted OrElse f Is Nothing OrElse Not f.Visible Then Return
+                acted = True
+                act(f)
+            End Sub
+    End Sub
 End Module
