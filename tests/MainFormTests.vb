@@ -1,6 +1,5 @@
 Imports System.IO
 Imports Bravilix.Matrixer
-Imports AppMy = Bravilix.Matrixer.App.My
 
 ''' <summary>
 ''' MainForm's jobs with 03 07 12 20 25 31 43 ticked, ベース個数 6, then 5 and 3, so the files are
