@@ -154,6 +154,33 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
+    Sub PrintPagePrintsTheSelectedRows()
+        Dim dir = NewFolder()
+        SaveResult(dir, &H3FUI, &H7EUI)
+        Dim f = Start(dir)
+        Try
+            f.Button10.PerformClick()
+            ' Prints to a preview with only the given row selected and returns the page as PNG.
+            Dim page = Function(row As Integer) As Byte()
+                           For Each li As ListViewItem In f.ListView1.Items
+                               li.Selected = (li.Index = row)
+                           Next
+                           Dim preview As New Drawing.Printing.PreviewPrintController()
+                           f.PrintDocument1.PrintController = preview
+                           f.PrintDocument1.Print()
+                           Using ms As New MemoryStream()
+                               preview.GetPreviewPageInfo().Single().Image.Save(ms, Drawing.Imaging.ImageFormat.Png)
+                               Return ms.ToArray()
+                           End Using
+                       End Function
+            ' The second row alone marks 43 where the first marks 03, so the pages differ.
+            Assert.NotEqual(page(0), page(1))
+        Finally
+            CloseMainForm(f)
+        End Try
+    End Sub
+
+    <Fact>
     Sub SessionsSaveOpenAndPromptBeforeLosingChanges()
         Dim dir = NewFolder()
         Dim session = Path.Combine(dir, "s.MatrixSession")

@@ -563,7 +563,7 @@ Partial Public Class MainForm
         Next
 
         While ListView1.SelectedItems.Count > PrintingPoint And maxprint > PrintingPoint
-            t = CUInt(ListView1.Items(PrintingPoint).Tag)
+            t = CUInt(ListView1.SelectedItems(PrintingPoint).Tag)
 
             For y2 As Integer = 1 To CheckedCount
                 ' Number n goes in column (n-1)\10 and row (n-1) Mod 10, so 23 lands in column 2,
