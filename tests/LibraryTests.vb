@@ -190,6 +190,10 @@ Public Class LibraryTests
         AddHandler m.Progress, Sub(sender, e) tickets.Add(e.Number)
         m.FixListFastWithFile(path)
         Assert.True(Covers(tickets, Masks(9, 4), 3))
+
+        ' A file holding any other type is refused rather than read.
+        m.SaveToBinaryFile(New ArrayList From {1}, path)
+        Assert.Throws(Of Runtime.Serialization.SerializationException)(Function() m.LoadFromBinaryFile(path))
         File.Delete(path)
     End Sub
 

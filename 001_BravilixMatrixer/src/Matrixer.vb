@@ -27,6 +27,18 @@ Public Class Matrix32
    End Sub
 
    ''' <summary>
+   ''' フィルターファイルと解析結果ファイルの型（BitArray、List(Of UInt32)）だけを通し、ほかの型があれば読み込みを止める
+   ''' </summary>
+   Private Class MatrixFileBinder
+      Inherits System.Runtime.Serialization.SerializationBinder
+      Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
+         If typeName = GetType(BitArray).FullName Then Return GetType(BitArray)
+         If typeName = GetType(List(Of UInt32)).FullName Then Return GetType(List(Of UInt32))
+         Throw New System.Runtime.Serialization.SerializationException("不正なファイル形式です。")
+      End Function
+   End Class
+
+   ''' <summary>
    ''' バイナリファイルから読み込む
    ''' </summary>
    ''' <param name="path"></param>
@@ -39,6 +51,7 @@ Public Class Matrix32
          RaiseEvent Message(Me, MyEventArgs)
          Using fs As New System.IO.FileStream(path, System.IO.FileMode.Open, System.IO.FileAccess.Read)
             Dim bf As New BinaryFormatter
+            bf.Binder = New MatrixFileBinder()
             Using gzs As New GZipStream(fs, CompressionMode.Decompress)
                obj = bf.Deserialize(gzs)
             End Using
