@@ -45,12 +45,12 @@ Public Class MainFormTests
             NumberBox(f, 43).Checked = False
             NumberBox(f, 43).Checked = True
             Assert.Equal({False, True, False}, Enabled(f))
-            Assert.True(f.リアルタイムフィルターRToolStripMenuItem.Enabled)
+            Assert.True(f.解析データ作成RToolStripMenuItem.Enabled)
             SaveResult(dir, 1)
             NumberBox(f, 43).Checked = False
             NumberBox(f, 43).Checked = True
             Assert.Equal({False, False, True}, Enabled(f))
-            Assert.True(f.高速フィルターEToolStripMenuItem.Enabled)
+            Assert.True(f.パターン作成EToolStripMenuItem.Enabled)
         Finally
             CloseMainForm(f)
         End Try

@@ -149,7 +149,7 @@ Module Ui
     Sub ChooseDataPathAndQuit()
         WhenMainFormShown(Sub(f)
                               AnswerNext("OK", Sub() f.FolderBrowserDialog1.SelectedPath = CStr(AppDomain.CurrentDomain.GetData("chosen")))
-                              f.オプションToolStripMenuItem.PerformClick()
+                              f.データパス指定ToolStripMenuItem.PerformClick()
                               f.終了ToolStripMenuItem.PerformClick()
                           End Sub)
     End Sub

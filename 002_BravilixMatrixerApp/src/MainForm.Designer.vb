@@ -57,15 +57,15 @@ Partial Class MainForm
         Me.toolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
         Me.終了ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.実行ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.高速フィルターEToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.リアルタイムフィルターRToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.パターン作成EToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.解析データ作成RToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Matrixフィルター作成ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.編集ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.すべて選択AToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.コピーToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ツールToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.オプションToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.データパス指定ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.印刷位置合わせ用PDF作成PToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ファイル生成GToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ヘルプToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -394,24 +394,24 @@ Partial Class MainForm
         '
         '実行ToolStripMenuItem
         '
-        Me.実行ToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.高速フィルターEToolStripMenuItem, Me.リアルタイムフィルターRToolStripMenuItem, Me.Matrixフィルター作成ToolStripMenuItem})
+        Me.実行ToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.パターン作成EToolStripMenuItem, Me.解析データ作成RToolStripMenuItem, Me.Matrixフィルター作成ToolStripMenuItem})
         Me.実行ToolStripMenuItem.Name = "実行ToolStripMenuItem"
         Me.実行ToolStripMenuItem.Size = New System.Drawing.Size(62, 22)
         Me.実行ToolStripMenuItem.Text = "実行(&R)"
         '
-        '高速フィルターEToolStripMenuItem
+        'パターン作成EToolStripMenuItem
         '
-        Me.高速フィルターEToolStripMenuItem.Name = "高速フィルターEToolStripMenuItem"
-        Me.高速フィルターEToolStripMenuItem.ShortcutKeys = System.Windows.Forms.Keys.F5
-        Me.高速フィルターEToolStripMenuItem.Size = New System.Drawing.Size(237, 22)
-        Me.高速フィルターEToolStripMenuItem.Text = "パターン作成(&E)"
+        Me.パターン作成EToolStripMenuItem.Name = "パターン作成EToolStripMenuItem"
+        Me.パターン作成EToolStripMenuItem.ShortcutKeys = System.Windows.Forms.Keys.F5
+        Me.パターン作成EToolStripMenuItem.Size = New System.Drawing.Size(237, 22)
+        Me.パターン作成EToolStripMenuItem.Text = "パターン作成(&E)"
         '
-        'リアルタイムフィルターRToolStripMenuItem
+        '解析データ作成RToolStripMenuItem
         '
-        Me.リアルタイムフィルターRToolStripMenuItem.Name = "リアルタイムフィルターRToolStripMenuItem"
-        Me.リアルタイムフィルターRToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Shift Or System.Windows.Forms.Keys.F5), System.Windows.Forms.Keys)
-        Me.リアルタイムフィルターRToolStripMenuItem.Size = New System.Drawing.Size(237, 22)
-        Me.リアルタイムフィルターRToolStripMenuItem.Text = "解析データ作成(&R)"
+        Me.解析データ作成RToolStripMenuItem.Name = "解析データ作成RToolStripMenuItem"
+        Me.解析データ作成RToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Shift Or System.Windows.Forms.Keys.F5), System.Windows.Forms.Keys)
+        Me.解析データ作成RToolStripMenuItem.Size = New System.Drawing.Size(237, 22)
+        Me.解析データ作成RToolStripMenuItem.Text = "解析データ作成(&R)"
         '
         'Matrixフィルター作成ToolStripMenuItem
         '
@@ -454,16 +454,16 @@ Partial Class MainForm
         '
         'ツールToolStripMenuItem
         '
-        Me.ツールToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.オプションToolStripMenuItem, Me.印刷位置合わせ用PDF作成PToolStripMenuItem, Me.ファイル生成GToolStripMenuItem})
+        Me.ツールToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.データパス指定ToolStripMenuItem, Me.印刷位置合わせ用PDF作成PToolStripMenuItem, Me.ファイル生成GToolStripMenuItem})
         Me.ツールToolStripMenuItem.Name = "ツールToolStripMenuItem"
         Me.ツールToolStripMenuItem.Size = New System.Drawing.Size(74, 22)
         Me.ツールToolStripMenuItem.Text = "ツール(&T)"
         '
-        'オプションToolStripMenuItem
+        'データパス指定ToolStripMenuItem
         '
-        Me.オプションToolStripMenuItem.Name = "オプションToolStripMenuItem"
-        Me.オプションToolStripMenuItem.Size = New System.Drawing.Size(236, 22)
-        Me.オプションToolStripMenuItem.Text = "データパス指定(&O)..."
+        Me.データパス指定ToolStripMenuItem.Name = "データパス指定ToolStripMenuItem"
+        Me.データパス指定ToolStripMenuItem.Size = New System.Drawing.Size(236, 22)
+        Me.データパス指定ToolStripMenuItem.Text = "データパス指定(&O)..."
         '
         '印刷位置合わせ用PDF作成PToolStripMenuItem
         '
@@ -665,11 +665,11 @@ Partial Class MainForm
     Friend WithEvents 終了ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 編集ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ツールToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents オプションToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents データパス指定ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ヘルプToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents バージョン情報ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 実行ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents 高速フィルターEToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents パターン作成EToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
@@ -682,7 +682,7 @@ Partial Class MainForm
     Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
     Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents リアルタイムフィルターRToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 解析データ作成RToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents NumericUpDown1 As System.Windows.Forms.NumericUpDown
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip

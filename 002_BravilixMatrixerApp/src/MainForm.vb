@@ -37,7 +37,7 @@ Partial Public Class MainForm
     ''' </summary>
     Dim PrintingPoint As Integer
 
-    Private Sub 高速フィルターEToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 高速フィルターEToolStripMenuItem.Click
+    Private Sub パターン作成EToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles パターン作成EToolStripMenuItem.Click
         ToolStripStatusLabel1.Text = "計算中"
         ListView1.Items.Clear()
         Dim m As Matrix32
@@ -179,7 +179,7 @@ Partial Public Class MainForm
         Next
     End Sub
 
-    Private Sub オプションToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles オプションToolStripMenuItem.Click
+    Private Sub データパス指定ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles データパス指定ToolStripMenuItem.Click
         FolderBrowserDialog1.SelectedPath = My.Settings.FilterPath
         If FolderBrowserDialog1.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             My.Settings.FilterPath = FolderBrowserDialog1.SelectedPath
@@ -195,7 +195,7 @@ Partial Public Class MainForm
                 My.Settings.FilterPath = My.Application.Info.DirectoryPath & "\Data"
                 My.Settings.Save()
             Else
-                オプションToolStripMenuItem.PerformClick()
+                データパス指定ToolStripMenuItem.PerformClick()
                 If My.Settings.FilterPath = "" Then
                     MessageBox.Show("保存先設定をしてから使用してください。終了します。", "終了します。", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Close()
@@ -253,20 +253,20 @@ Partial Public Class MainForm
         Button10.Enabled = Button10.Enabled And CheckedCount > CInt(NumericUpDown4.Value)
         Button1.Enabled = Button1.Enabled And CheckedCount > CInt(NumericUpDown4.Value) And Not Button10.Enabled
         Button2.Enabled = Not Button1.Enabled And CheckedCount > CInt(NumericUpDown4.Value) And Not Button10.Enabled
-        高速フィルターEToolStripMenuItem.Enabled = Button10.Enabled
-        リアルタイムフィルターRToolStripMenuItem.Enabled = Button1.Enabled
+        パターン作成EToolStripMenuItem.Enabled = Button10.Enabled
+        解析データ作成RToolStripMenuItem.Enabled = Button1.Enabled
         Matrixフィルター作成ToolStripMenuItem.Enabled = Button2.Enabled
     End Sub
 
     Private Sub Button10_Click(sender As System.Object, e As System.EventArgs) Handles Button10.Click
-        高速フィルターEToolStripMenuItem.PerformClick()
+        パターン作成EToolStripMenuItem.PerformClick()
     End Sub
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
-        リアルタイムフィルターRToolStripMenuItem.PerformClick()
+        解析データ作成RToolStripMenuItem.PerformClick()
     End Sub
 
-    Private Sub リアルタイムフィルターRToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles リアルタイムフィルターRToolStripMenuItem.Click
+    Private Sub 解析データ作成RToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 解析データ作成RToolStripMenuItem.Click
         Dim m As Matrix32
         Dim filterFilePath As String
         Dim selcount = CheckedCount
