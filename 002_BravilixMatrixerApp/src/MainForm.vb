@@ -41,29 +41,27 @@ Partial Public Class MainForm
         ToolStripStatusLabel1.Text = "計算中"
         ListView1.Items.Clear()
         Dim m As Matrix32
-        Dim filterFilePath As String
-        Dim blackList As List(Of UInt32)
-        Dim filterFileName As String
+        Dim tickets As List(Of UInt32)
+        Dim resultFilePath As String
         Dim selcount = CheckedCount
         Dim vol As Integer
-        Dim answord As Integer
-        Dim base As Integer
+        Dim efficiency As Integer
         Dim item As UInt32
         ' File names put the base count before the checked count: 10 checked, base 6, then 5 and 3
         ' gives "Data.6.10.5.3.MatrixResult". Every place that reads or writes these files must
         ' build the name the same way.
-        filterFileName = String.Format("{0}\Data.{2}.{1}.{3}.{4}.MatrixResult", My.Settings.FilterPath, selcount, CInt(NumericUpDown4.Value), CInt(NumericUpDown2.Value), CInt(NumericUpDown3.Value))
+        resultFilePath = String.Format("{0}\Data.{2}.{1}.{3}.{4}.MatrixResult", My.Settings.FilterPath, selcount, CInt(NumericUpDown4.Value), CInt(NumericUpDown2.Value), CInt(NumericUpDown3.Value))
         m = New Matrix32(selcount, CInt(NumericUpDown4.Value), CInt(NumericUpDown2.Value), CInt(NumericUpDown3.Value))
         vol = 0
         Try
-            blackList = m.LoadFromBinaryFile(filterFileName)
-            answord = blackList.Count
+            tickets = m.LoadFromBinaryFile(resultFilePath)
+            efficiency = tickets.Count
             ' Rows are numbered upward from 1 while the third column counts down, so four entries
             ' show 4, 3, 2, 1.
-            For Each item In blackList
+            For Each item In tickets
                 vol += 1
-                AddNumberView(ListView1, item, CheckedCount, answord, vol)
-                answord -= 1
+                AddNumberView(ListView1, item, CheckedCount, efficiency, vol)
+                efficiency -= 1
             Next
             For Each ch As ColumnHeader In ListView1.Columns
                 ch.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
@@ -358,41 +356,41 @@ Partial Public Class MainForm
     ''' </summary>
     Public Sub LoadFile(path As String)
         If My.Computer.FileSystem.FileExists(path) Then
-            Dim xmlDoc As Document
+            Dim session As Document
             Using s As New System.IO.FileStream(path, System.IO.FileMode.Open, System.IO.FileAccess.Read)
                 Dim binaryFormatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
                 binaryFormatter.Binder = New DocumentBinder()
                 Using gs = New System.IO.Compression.GZipStream(s, System.IO.Compression.CompressionMode.Decompress)
-                    xmlDoc = CType(binaryFormatter.Deserialize(gs), Document)
+                    session = CType(binaryFormatter.Deserialize(gs), Document)
                 End Using
             End Using
             ' Checks are restored first, then the counts. Each assignment fires the change
             ' handlers, so the buttons end up computed against the final values.
             For i As Integer = 0 To 42
-                NumberBox(i).Checked = xmlDoc.Checks(i)
+                NumberBox(i).Checked = session.Checks(i)
             Next
-            NumericUpDown1.Value = xmlDoc.Nums(0)
-            NumericUpDown4.Value = xmlDoc.Nums(3)
-            NumericUpDown2.Value = xmlDoc.Nums(1)
-            NumericUpDown3.Value = xmlDoc.Nums(2)
+            NumericUpDown1.Value = session.Nums(0)
+            NumericUpDown4.Value = session.Nums(3)
+            NumericUpDown2.Value = session.Nums(1)
+            NumericUpDown3.Value = session.Nums(2)
         Else
             Throw New Exception("ファイルがありません。")
         End If
     End Sub
 
     Public Sub SaveFile(path As String)
-        Dim xmlDoc As New Document()
+        Dim session As New Document()
         For i As Integer = 0 To 42
-            xmlDoc.Checks(i) = NumberBox(i).Checked
+            session.Checks(i) = NumberBox(i).Checked
         Next
-        xmlDoc.Nums(0) = NumericUpDown1.Value
-        xmlDoc.Nums(1) = NumericUpDown2.Value
-        xmlDoc.Nums(2) = NumericUpDown3.Value
-        xmlDoc.Nums(3) = NumericUpDown4.Value
+        session.Nums(0) = NumericUpDown1.Value
+        session.Nums(1) = NumericUpDown2.Value
+        session.Nums(2) = NumericUpDown3.Value
+        session.Nums(3) = NumericUpDown4.Value
         Using s As New System.IO.FileStream(path, System.IO.FileMode.Create, System.IO.FileAccess.Write)
             Dim binaryFormatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
             Using gs = New System.IO.Compression.GZipStream(s, System.IO.Compression.CompressionMode.Compress)
-                binaryFormatter.Serialize(gs, xmlDoc)
+                binaryFormatter.Serialize(gs, session)
             End Using
         End Using
     End Sub
@@ -605,20 +603,20 @@ Partial Public Class MainForm
         Dim m As Matrix32
         Dim mtx As BitArray()
         ' The dialog defaults to No.
-        Dim result = MessageBox.Show("解析に必要なフィルターファイルを生成します。これには複雑な演算処理が必要になりますので、選択した数字が多いほど生成に時間がかかります。十分なスピードのCPUや十分なメモリが搭載されていないと、場合によってはハングアップしますが、実行してもよろしいですか？", "Matrixフィルターファイルを生成します。", MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2)
+        Dim answer = MessageBox.Show("解析に必要なフィルターファイルを生成します。これには複雑な演算処理が必要になりますので、選択した数字が多いほど生成に時間がかかります。十分なスピードのCPUや十分なメモリが搭載されていないと、場合によってはハングアップしますが、実行してもよろしいですか？", "Matrixフィルターファイルを生成します。", MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2)
         Dim selcount = CheckedCount
         Dim base As Integer
-        Dim sel As Integer
-        Dim vol As Integer
-        If result = Windows.Forms.DialogResult.Yes Then
+        Dim occer As Integer
+        Dim match As Integer
+        If answer = Windows.Forms.DialogResult.Yes Then
             base = CInt(NumericUpDown4.Value)
-            sel = CInt(NumericUpDown2.Value)
-            vol = CInt(NumericUpDown3.Value)
-            m = New Matrix32(selcount, base, sel, vol)
+            occer = CInt(NumericUpDown2.Value)
+            match = CInt(NumericUpDown3.Value)
+            m = New Matrix32(selcount, base, occer, match)
             mtx = m.CreateMatrixBitArray()
             ' Nothing is written when CreateMatrixBitArray returns Nothing. The refresh afterwards
             ' enables analysis once the filter file exists.
-            If mtx IsNot Nothing Then m.SaveToBinaryFile(mtx, String.Format("{0}\Data.{2}.{1}.{3}.{4}.MatrixFilter", My.Settings.FilterPath, selcount, base, sel, vol))
+            If mtx IsNot Nothing Then m.SaveToBinaryFile(mtx, String.Format("{0}\Data.{2}.{1}.{3}.{4}.MatrixFilter", My.Settings.FilterPath, selcount, base, occer, match))
             m = Nothing
             mtx = Nothing
             System.GC.Collect()
