@@ -41,7 +41,7 @@ Public Class CreateForm
                     ' below that.
                     If Selects = NumericUpDown2.Value And Bases = NumericUpDown4.Value Then
                         Matchs = NumericUpDown6.Value
-                    ElseIf Bases = 6 Then
+                    ElseIf Bases = Baseの初期値 Then
                         Matchs = 5
                     Else
                         Matchs = Bases
@@ -78,7 +78,6 @@ Public Class CreateForm
 
             MessageBox.Show("作成完了")
         End If
-        Exit Sub
     End Sub
 
     'NF330 ビット制御
@@ -160,8 +159,6 @@ Public Class CreateForm
 
         Matrix32.MakeBitArray(OtherCountList, 1, SelectCount, OccerCount, 0, 0)
         Matrix32.MakeBitArray(BaseCountlist, 1, SelectCount, BaseCount, 0, 0)
-
-        Dim CountList As New List(Of UInt32)
 
         ' VB array bounds are upper indices, so this array has one more row and one more column
         ' than the loops fill, and those extra cells stay False. Indexing here is (base, drawn),
@@ -276,8 +273,6 @@ Public Class CreateForm
 
         Matrix32.MakeBitArray(OtherCountList, 1, SelectCount, OccerCount, 0, 0)
         Matrix32.MakeBitArray(BaseCountlist, 1, SelectCount, BaseCount, 0, 0)
-
-        Dim TestBaseSeet As New List(Of UInt32)
 
         Dim MapImg As New Bitmap(BaseCountlist.Length, OtherCountList.Length, Imaging.PixelFormat.Format16bppRgb555)
 
@@ -415,7 +410,7 @@ Public Class CreateForm
     End Sub
 
     '処理部分
-    Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub CreateForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Both buttons write and read their files in this folder.
         ToolStripStatusLabel1.Text = "保存先：" & My.Settings.FilterPath
     End Sub
