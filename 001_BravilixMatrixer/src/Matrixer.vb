@@ -108,7 +108,7 @@ Public Class Matrix32
       Dim MyEventArgs As New MessageEventArgs
       MyEventArgs.Message = "フィルターリング中…"
       RaiseEvent [Message](Me, MyEventArgs)
-      MakeBitArray(Me.Big, 1, CInt(SelectCount), CInt(BaseCount))
+      MakeBitArray(Me.Big, 1, SelectCount, BaseCount)
       Dim MatrixFilter() As BitArray
       Try
          MatrixFilter = CType(LoadFromBinaryFile(path), BitArray())
@@ -125,7 +125,7 @@ Public Class Matrix32
          MyEventArgs.Volume = MaxDeleteCount
          RaiseEvent [Progress](Me, MyEventArgs)
 
-         If SelectCount - (CInt(BaseCount) * DeleteOccerCount) < BaseCount Then
+         If SelectCount - (BaseCount * DeleteOccerCount) < BaseCount Then
             For j = 0 To MatrixFilter.Length - 1
                If Not MatrixFilter(j) Is Nothing Then
                   If MatrixFilter(j).Item(FixIndex) Then MatrixFilter(j) = Nothing
@@ -153,7 +153,7 @@ Public Class Matrix32
 
             FixIndex = BestNum
          Else
-            FixIndex = CInt(Combination(SelectCount, BaseCount) - Combination(SelectCount - (CInt(BaseCount) * DeleteOccerCount), CInt(BaseCount)))
+            FixIndex = Combination(SelectCount, BaseCount) - Combination(SelectCount - (BaseCount * DeleteOccerCount), BaseCount)
             MaxDeleteCount = 0
          End If
       Loop Until FixIndex = -1
@@ -201,8 +201,8 @@ Public Class Matrix32
       End Try
 
       For i = 0 To AllCount - 1
-         AllCount = CInt(Combination(SelectCount, BaseCount) - Combination(SelectCount - (BaseCount * i), BaseCount))
-         Number = CUInt(DeleteList(AllCount))
+         AllCount = Combination(SelectCount, BaseCount) - Combination(SelectCount - (BaseCount * i), BaseCount)
+         Number = DeleteList(AllCount)
          Dim x As Integer = 0
          While x < DeleteFilter.Count
             If OccerCount = MatchCount Then
@@ -237,7 +237,7 @@ Public Class Matrix32
          MyFilter(i) = New BitArray(DeleteList.Length)
       Next
       For AllCount = 0 To DeleteList.Count - 1
-         Number = CUInt(DeleteList(AllCount))
+         Number = DeleteList(AllCount)
          Dim n As Integer = 0
          Dim m As Integer = 0
          Do While n < DeleteFilter.Count
