@@ -89,7 +89,6 @@ Public Class Matrix
         Dim ret As New Collections.Generic.List(Of Long)
 
         BigIndex = 0
-        Dim MaxCount As Integer = 0
         Do
             BigData = Big(BigIndex)
             ret.Add(BigData)
@@ -125,7 +124,6 @@ Public Class Matrix
         Dim i As Integer
 
         BigIndex = 0
-        Dim MaxCount As Integer = 0
         Do
             BigData = Big(BigIndex)
             ret.Add(BigData)
@@ -332,7 +330,6 @@ Public Class Matrix
         Dim ret As New Collections.Generic.List(Of Long)
 
         BigIndex = 0
-        Dim MaxCount As Integer = 0
         Do
             BigData = Big(BigIndex)
             ret.Add(BigData)
@@ -454,7 +451,7 @@ Public Class Matrix
             ByRef Big() As Integer, _
             ByRef Small() As Integer) As Collections.Generic.List(Of Integer)
 
-        Dim iBig, iSmall As Integer
+        Dim iBig As Integer
         Dim nSmall, nBig As Integer
         Dim ret As New Collections.Generic.List(Of Integer)
         Dim startindex As Integer = 0
@@ -913,7 +910,6 @@ Public Class Matrix
     Public Shared Function Combination( _
             ByVal AllNumberCount As Integer, _
             Optional ByVal SelectCount As Integer = -1) As Integer
-        Dim I As Integer
         Dim result As Integer
 
         ' k > n is checked before n < 1, so the two error codes do not overlap for k > n.
@@ -1090,7 +1086,7 @@ Public Class Matrix
         Dim iChoice As Integer
         Dim iClear As Integer
         Dim iC As Long
-        Dim iSta, iFin, iSel As Integer
+        Dim iSta, iSel As Integer
         If ChoiceCount > 1 Then
             ' The smallest number stops at MaxNumber - ChoiceCount + 1 so that ChoiceCount - 1
             ' larger numbers are still left, for example 38 for 43 choose 6.
@@ -1181,7 +1177,7 @@ Public Class Matrix
         Dim iChoice As Integer
         Dim iClear As Integer
         Dim iC As Integer
-        Dim iSta, iFin, iSel As Integer
+        Dim iSta, iSel As Integer
         If ChoiceCount > 1 Then
             For iSel = MinNumber To MaxNumber - ChoiceCount + 1
                 ipb = iP
@@ -1253,7 +1249,7 @@ Public Class Matrix
         Dim iChoice As Integer
         Dim iClear As Integer
         Dim iC As Long
-        Dim iSta, iFin, iSel As Integer
+        Dim iSta, iSel As Integer
         If ChoiceCount > 1 Then
             For iSel = MinNumber To MaxNumber - ChoiceCount + 1
                 ipb = iP
