@@ -1381,125 +1381,125 @@ Public Class Matrix
         Select Case AllCount
             ' i >> k And 1 parses as (i >> k) And 1, because shifts bind tighter than And. The
             ' And 1 keeps each term at 0 or 1 even when bit 31 makes i negative.
-            Case 1 : Return MatchCount <= CInt(i And 1)
-            Case 2 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1)
-            Case 3 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1)
-            Case 4 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1)
-            Case 5 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1)
-            Case 6 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1)
-            Case 7 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1)
-            Case 8 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1)
-            Case 9 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1)
-            Case 10 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1) + CInt(i >> 9 And 1)
-            Case 11 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1) + CInt(i >> 9 And 1) + _
-                                    CInt(i >> 10 And 1)
-            Case 12 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1) + CInt(i >> 9 And 1) + _
-                                    CInt(i >> 10 And 1) + CInt(i >> 11 And 1)
-            Case 13 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1) + CInt(i >> 9 And 1) + _
-                                    CInt(i >> 10 And 1) + CInt(i >> 11 And 1) + CInt(i >> 12 And 1)
-            Case 14 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1) + CInt(i >> 9 And 1) + _
-                                    CInt(i >> 10 And 1) + CInt(i >> 11 And 1) + CInt(i >> 12 And 1) + CInt(i >> 13 And 1)
-            Case 15 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1) + CInt(i >> 9 And 1) + _
-                                    CInt(i >> 10 And 1) + CInt(i >> 11 And 1) + CInt(i >> 12 And 1) + CInt(i >> 13 And 1) + CInt(i >> 14 And 1)
-            Case 16 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1) + CInt(i >> 9 And 1) + _
-                                    CInt(i >> 10 And 1) + CInt(i >> 11 And 1) + CInt(i >> 12 And 1) + CInt(i >> 13 And 1) + CInt(i >> 14 And 1) + _
-                                    CInt(i >> 15 And 1)
-            Case 17 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1) + CInt(i >> 9 And 1) + _
-                                    CInt(i >> 10 And 1) + CInt(i >> 11 And 1) + CInt(i >> 12 And 1) + CInt(i >> 13 And 1) + CInt(i >> 14 And 1) + _
-                                    CInt(i >> 15 And 1) + CInt(i >> 16 And 1)
-            Case 18 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1) + CInt(i >> 9 And 1) + _
-                                    CInt(i >> 10 And 1) + CInt(i >> 11 And 1) + CInt(i >> 12 And 1) + CInt(i >> 13 And 1) + CInt(i >> 14 And 1) + _
-                                    CInt(i >> 15 And 1) + CInt(i >> 16 And 1) + CInt(i >> 17 And 1)
-            Case 19 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1) + CInt(i >> 9 And 1) + _
-                                    CInt(i >> 10 And 1) + CInt(i >> 11 And 1) + CInt(i >> 12 And 1) + CInt(i >> 13 And 1) + CInt(i >> 14 And 1) + _
-                                    CInt(i >> 15 And 1) + CInt(i >> 16 And 1) + CInt(i >> 17 And 1) + CInt(i >> 18 And 1)
-            Case 20 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1) + CInt(i >> 9 And 1) + _
-                                    CInt(i >> 10 And 1) + CInt(i >> 11 And 1) + CInt(i >> 12 And 1) + CInt(i >> 13 And 1) + CInt(i >> 14 And 1) + _
-                                    CInt(i >> 15 And 1) + CInt(i >> 16 And 1) + CInt(i >> 17 And 1) + CInt(i >> 18 And 1) + CInt(i >> 19 And 1)
-            Case 21 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1) + CInt(i >> 9 And 1) + _
-                                    CInt(i >> 10 And 1) + CInt(i >> 11 And 1) + CInt(i >> 12 And 1) + CInt(i >> 13 And 1) + CInt(i >> 14 And 1) + _
-                                    CInt(i >> 15 And 1) + CInt(i >> 16 And 1) + CInt(i >> 17 And 1) + CInt(i >> 18 And 1) + CInt(i >> 19 And 1) + _
-                                    CInt(i >> 20 And 1)
-            Case 22 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1) + CInt(i >> 9 And 1) + _
-                                    CInt(i >> 10 And 1) + CInt(i >> 11 And 1) + CInt(i >> 12 And 1) + CInt(i >> 13 And 1) + CInt(i >> 14 And 1) + _
-                                    CInt(i >> 15 And 1) + CInt(i >> 16 And 1) + CInt(i >> 17 And 1) + CInt(i >> 18 And 1) + CInt(i >> 19 And 1) + _
-                                    CInt(i >> 20 And 1) + CInt(i >> 21 And 1)
-            Case 23 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1) + CInt(i >> 9 And 1) + _
-                                    CInt(i >> 10 And 1) + CInt(i >> 11 And 1) + CInt(i >> 12 And 1) + CInt(i >> 13 And 1) + CInt(i >> 14 And 1) + _
-                                    CInt(i >> 15 And 1) + CInt(i >> 16 And 1) + CInt(i >> 17 And 1) + CInt(i >> 18 And 1) + CInt(i >> 19 And 1) + _
-                                    CInt(i >> 20 And 1) + CInt(i >> 21 And 1) + CInt(i >> 22 And 1)
-            Case 24 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1) + CInt(i >> 9 And 1) + _
-                                    CInt(i >> 10 And 1) + CInt(i >> 11 And 1) + CInt(i >> 12 And 1) + CInt(i >> 13 And 1) + CInt(i >> 14 And 1) + _
-                                    CInt(i >> 15 And 1) + CInt(i >> 16 And 1) + CInt(i >> 17 And 1) + CInt(i >> 18 And 1) + CInt(i >> 19 And 1) + _
-                                    CInt(i >> 20 And 1) + CInt(i >> 21 And 1) + CInt(i >> 22 And 1) + CInt(i >> 23 And 1)
-            Case 25 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1) + CInt(i >> 9 And 1) + _
-                                    CInt(i >> 10 And 1) + CInt(i >> 11 And 1) + CInt(i >> 12 And 1) + CInt(i >> 13 And 1) + CInt(i >> 14 And 1) + _
-                                    CInt(i >> 15 And 1) + CInt(i >> 16 And 1) + CInt(i >> 17 And 1) + CInt(i >> 18 And 1) + CInt(i >> 19 And 1) + _
-                                    CInt(i >> 20 And 1) + CInt(i >> 21 And 1) + CInt(i >> 22 And 1) + CInt(i >> 23 And 1) + CInt(i >> 24 And 1)
-            Case 26 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1) + CInt(i >> 9 And 1) + _
-                                    CInt(i >> 10 And 1) + CInt(i >> 11 And 1) + CInt(i >> 12 And 1) + CInt(i >> 13 And 1) + CInt(i >> 14 And 1) + _
-                                    CInt(i >> 15 And 1) + CInt(i >> 16 And 1) + CInt(i >> 17 And 1) + CInt(i >> 18 And 1) + CInt(i >> 19 And 1) + _
-                                    CInt(i >> 20 And 1) + CInt(i >> 21 And 1) + CInt(i >> 22 And 1) + CInt(i >> 23 And 1) + CInt(i >> 24 And 1) + _
-                                    CInt(i >> 25 And 1)
-            Case 27 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1) + CInt(i >> 9 And 1) + _
-                                    CInt(i >> 10 And 1) + CInt(i >> 11 And 1) + CInt(i >> 12 And 1) + CInt(i >> 13 And 1) + CInt(i >> 14 And 1) + _
-                                    CInt(i >> 15 And 1) + CInt(i >> 16 And 1) + CInt(i >> 17 And 1) + CInt(i >> 18 And 1) + CInt(i >> 19 And 1) + _
-                                    CInt(i >> 20 And 1) + CInt(i >> 21 And 1) + CInt(i >> 22 And 1) + CInt(i >> 23 And 1) + CInt(i >> 24 And 1) + _
-                                    CInt(i >> 25 And 1) + CInt(i >> 26 And 1)
-            Case 28 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1) + CInt(i >> 9 And 1) + _
-                                    CInt(i >> 10 And 1) + CInt(i >> 11 And 1) + CInt(i >> 12 And 1) + CInt(i >> 13 And 1) + CInt(i >> 14 And 1) + _
-                                    CInt(i >> 15 And 1) + CInt(i >> 16 And 1) + CInt(i >> 17 And 1) + CInt(i >> 18 And 1) + CInt(i >> 19 And 1) + _
-                                    CInt(i >> 20 And 1) + CInt(i >> 21 And 1) + CInt(i >> 22 And 1) + CInt(i >> 23 And 1) + CInt(i >> 24 And 1) + _
-                                    CInt(i >> 25 And 1) + CInt(i >> 26 And 1) + CInt(i >> 27 And 1)
-            Case 29 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1) + CInt(i >> 9 And 1) + _
-                                    CInt(i >> 10 And 1) + CInt(i >> 11 And 1) + CInt(i >> 12 And 1) + CInt(i >> 13 And 1) + CInt(i >> 14 And 1) + _
-                                    CInt(i >> 15 And 1) + CInt(i >> 16 And 1) + CInt(i >> 17 And 1) + CInt(i >> 18 And 1) + CInt(i >> 19 And 1) + _
-                                    CInt(i >> 20 And 1) + CInt(i >> 21 And 1) + CInt(i >> 22 And 1) + CInt(i >> 23 And 1) + CInt(i >> 24 And 1) + _
-                                    CInt(i >> 25 And 1) + CInt(i >> 26 And 1) + CInt(i >> 27 And 1) + CInt(i >> 28 And 1)
-            Case 30 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1) + CInt(i >> 9 And 1) + _
-                                    CInt(i >> 10 And 1) + CInt(i >> 11 And 1) + CInt(i >> 12 And 1) + CInt(i >> 13 And 1) + CInt(i >> 14 And 1) + _
-                                    CInt(i >> 15 And 1) + CInt(i >> 16 And 1) + CInt(i >> 17 And 1) + CInt(i >> 18 And 1) + CInt(i >> 19 And 1) + _
-                                    CInt(i >> 20 And 1) + CInt(i >> 21 And 1) + CInt(i >> 22 And 1) + CInt(i >> 23 And 1) + CInt(i >> 24 And 1) + _
-                                    CInt(i >> 25 And 1) + CInt(i >> 26 And 1) + CInt(i >> 27 And 1) + CInt(i >> 28 And 1) + CInt(i >> 29 And 1)
-            Case 31 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1) + CInt(i >> 9 And 1) + _
-                                    CInt(i >> 10 And 1) + CInt(i >> 11 And 1) + CInt(i >> 12 And 1) + CInt(i >> 13 And 1) + CInt(i >> 14 And 1) + _
-                                    CInt(i >> 15 And 1) + CInt(i >> 16 And 1) + CInt(i >> 17 And 1) + CInt(i >> 18 And 1) + CInt(i >> 19 And 1) + _
-                                    CInt(i >> 20 And 1) + CInt(i >> 21 And 1) + CInt(i >> 22 And 1) + CInt(i >> 23 And 1) + CInt(i >> 24 And 1) + _
-                                    CInt(i >> 25 And 1) + CInt(i >> 26 And 1) + CInt(i >> 27 And 1) + CInt(i >> 28 And 1) + CInt(i >> 29 And 1) + _
-                                    CInt(i >> 30 And 1)
-            Case 32 : Return MatchCount <= CInt(i And 1) + CInt(i >> 1 And 1) + CInt(i >> 2 And 1) + CInt(i >> 3 And 1) + CInt(i >> 4 And 1) + _
-                                    CInt(i >> 5 And 1) + CInt(i >> 6 And 1) + CInt(i >> 7 And 1) + CInt(i >> 8 And 1) + CInt(i >> 9 And 1) + _
-                                    CInt(i >> 10 And 1) + CInt(i >> 11 And 1) + CInt(i >> 12 And 1) + CInt(i >> 13 And 1) + CInt(i >> 14 And 1) + _
-                                    CInt(i >> 15 And 1) + CInt(i >> 16 And 1) + CInt(i >> 17 And 1) + CInt(i >> 18 And 1) + CInt(i >> 19 And 1) + _
-                                    CInt(i >> 20 And 1) + CInt(i >> 21 And 1) + CInt(i >> 22 And 1) + CInt(i >> 23 And 1) + CInt(i >> 24 And 1) + _
-                                    CInt(i >> 25 And 1) + CInt(i >> 26 And 1) + CInt(i >> 27 And 1) + CInt(i >> 28 And 1) + CInt(i >> 29 And 1) + _
-                                    CInt(i >> 30 And 1) + CInt(i >> 31 And 1)
+            Case 1 : Return MatchCount <= (i And 1)
+            Case 2 : Return MatchCount <= (i And 1) + (i >> 1 And 1)
+            Case 3 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1)
+            Case 4 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1)
+            Case 5 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1)
+            Case 6 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1)
+            Case 7 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1)
+            Case 8 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1)
+            Case 9 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1)
+            Case 10 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1) + (i >> 9 And 1)
+            Case 11 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1) + (i >> 9 And 1) + _
+                                    (i >> 10 And 1)
+            Case 12 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1) + (i >> 9 And 1) + _
+                                    (i >> 10 And 1) + (i >> 11 And 1)
+            Case 13 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1) + (i >> 9 And 1) + _
+                                    (i >> 10 And 1) + (i >> 11 And 1) + (i >> 12 And 1)
+            Case 14 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1) + (i >> 9 And 1) + _
+                                    (i >> 10 And 1) + (i >> 11 And 1) + (i >> 12 And 1) + (i >> 13 And 1)
+            Case 15 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1) + (i >> 9 And 1) + _
+                                    (i >> 10 And 1) + (i >> 11 And 1) + (i >> 12 And 1) + (i >> 13 And 1) + (i >> 14 And 1)
+            Case 16 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1) + (i >> 9 And 1) + _
+                                    (i >> 10 And 1) + (i >> 11 And 1) + (i >> 12 And 1) + (i >> 13 And 1) + (i >> 14 And 1) + _
+                                    (i >> 15 And 1)
+            Case 17 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1) + (i >> 9 And 1) + _
+                                    (i >> 10 And 1) + (i >> 11 And 1) + (i >> 12 And 1) + (i >> 13 And 1) + (i >> 14 And 1) + _
+                                    (i >> 15 And 1) + (i >> 16 And 1)
+            Case 18 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1) + (i >> 9 And 1) + _
+                                    (i >> 10 And 1) + (i >> 11 And 1) + (i >> 12 And 1) + (i >> 13 And 1) + (i >> 14 And 1) + _
+                                    (i >> 15 And 1) + (i >> 16 And 1) + (i >> 17 And 1)
+            Case 19 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1) + (i >> 9 And 1) + _
+                                    (i >> 10 And 1) + (i >> 11 And 1) + (i >> 12 And 1) + (i >> 13 And 1) + (i >> 14 And 1) + _
+                                    (i >> 15 And 1) + (i >> 16 And 1) + (i >> 17 And 1) + (i >> 18 And 1)
+            Case 20 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1) + (i >> 9 And 1) + _
+                                    (i >> 10 And 1) + (i >> 11 And 1) + (i >> 12 And 1) + (i >> 13 And 1) + (i >> 14 And 1) + _
+                                    (i >> 15 And 1) + (i >> 16 And 1) + (i >> 17 And 1) + (i >> 18 And 1) + (i >> 19 And 1)
+            Case 21 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1) + (i >> 9 And 1) + _
+                                    (i >> 10 And 1) + (i >> 11 And 1) + (i >> 12 And 1) + (i >> 13 And 1) + (i >> 14 And 1) + _
+                                    (i >> 15 And 1) + (i >> 16 And 1) + (i >> 17 And 1) + (i >> 18 And 1) + (i >> 19 And 1) + _
+                                    (i >> 20 And 1)
+            Case 22 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1) + (i >> 9 And 1) + _
+                                    (i >> 10 And 1) + (i >> 11 And 1) + (i >> 12 And 1) + (i >> 13 And 1) + (i >> 14 And 1) + _
+                                    (i >> 15 And 1) + (i >> 16 And 1) + (i >> 17 And 1) + (i >> 18 And 1) + (i >> 19 And 1) + _
+                                    (i >> 20 And 1) + (i >> 21 And 1)
+            Case 23 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1) + (i >> 9 And 1) + _
+                                    (i >> 10 And 1) + (i >> 11 And 1) + (i >> 12 And 1) + (i >> 13 And 1) + (i >> 14 And 1) + _
+                                    (i >> 15 And 1) + (i >> 16 And 1) + (i >> 17 And 1) + (i >> 18 And 1) + (i >> 19 And 1) + _
+                                    (i >> 20 And 1) + (i >> 21 And 1) + (i >> 22 And 1)
+            Case 24 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1) + (i >> 9 And 1) + _
+                                    (i >> 10 And 1) + (i >> 11 And 1) + (i >> 12 And 1) + (i >> 13 And 1) + (i >> 14 And 1) + _
+                                    (i >> 15 And 1) + (i >> 16 And 1) + (i >> 17 And 1) + (i >> 18 And 1) + (i >> 19 And 1) + _
+                                    (i >> 20 And 1) + (i >> 21 And 1) + (i >> 22 And 1) + (i >> 23 And 1)
+            Case 25 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1) + (i >> 9 And 1) + _
+                                    (i >> 10 And 1) + (i >> 11 And 1) + (i >> 12 And 1) + (i >> 13 And 1) + (i >> 14 And 1) + _
+                                    (i >> 15 And 1) + (i >> 16 And 1) + (i >> 17 And 1) + (i >> 18 And 1) + (i >> 19 And 1) + _
+                                    (i >> 20 And 1) + (i >> 21 And 1) + (i >> 22 And 1) + (i >> 23 And 1) + (i >> 24 And 1)
+            Case 26 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1) + (i >> 9 And 1) + _
+                                    (i >> 10 And 1) + (i >> 11 And 1) + (i >> 12 And 1) + (i >> 13 And 1) + (i >> 14 And 1) + _
+                                    (i >> 15 And 1) + (i >> 16 And 1) + (i >> 17 And 1) + (i >> 18 And 1) + (i >> 19 And 1) + _
+                                    (i >> 20 And 1) + (i >> 21 And 1) + (i >> 22 And 1) + (i >> 23 And 1) + (i >> 24 And 1) + _
+                                    (i >> 25 And 1)
+            Case 27 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1) + (i >> 9 And 1) + _
+                                    (i >> 10 And 1) + (i >> 11 And 1) + (i >> 12 And 1) + (i >> 13 And 1) + (i >> 14 And 1) + _
+                                    (i >> 15 And 1) + (i >> 16 And 1) + (i >> 17 And 1) + (i >> 18 And 1) + (i >> 19 And 1) + _
+                                    (i >> 20 And 1) + (i >> 21 And 1) + (i >> 22 And 1) + (i >> 23 And 1) + (i >> 24 And 1) + _
+                                    (i >> 25 And 1) + (i >> 26 And 1)
+            Case 28 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1) + (i >> 9 And 1) + _
+                                    (i >> 10 And 1) + (i >> 11 And 1) + (i >> 12 And 1) + (i >> 13 And 1) + (i >> 14 And 1) + _
+                                    (i >> 15 And 1) + (i >> 16 And 1) + (i >> 17 And 1) + (i >> 18 And 1) + (i >> 19 And 1) + _
+                                    (i >> 20 And 1) + (i >> 21 And 1) + (i >> 22 And 1) + (i >> 23 And 1) + (i >> 24 And 1) + _
+                                    (i >> 25 And 1) + (i >> 26 And 1) + (i >> 27 And 1)
+            Case 29 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1) + (i >> 9 And 1) + _
+                                    (i >> 10 And 1) + (i >> 11 And 1) + (i >> 12 And 1) + (i >> 13 And 1) + (i >> 14 And 1) + _
+                                    (i >> 15 And 1) + (i >> 16 And 1) + (i >> 17 And 1) + (i >> 18 And 1) + (i >> 19 And 1) + _
+                                    (i >> 20 And 1) + (i >> 21 And 1) + (i >> 22 And 1) + (i >> 23 And 1) + (i >> 24 And 1) + _
+                                    (i >> 25 And 1) + (i >> 26 And 1) + (i >> 27 And 1) + (i >> 28 And 1)
+            Case 30 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1) + (i >> 9 And 1) + _
+                                    (i >> 10 And 1) + (i >> 11 And 1) + (i >> 12 And 1) + (i >> 13 And 1) + (i >> 14 And 1) + _
+                                    (i >> 15 And 1) + (i >> 16 And 1) + (i >> 17 And 1) + (i >> 18 And 1) + (i >> 19 And 1) + _
+                                    (i >> 20 And 1) + (i >> 21 And 1) + (i >> 22 And 1) + (i >> 23 And 1) + (i >> 24 And 1) + _
+                                    (i >> 25 And 1) + (i >> 26 And 1) + (i >> 27 And 1) + (i >> 28 And 1) + (i >> 29 And 1)
+            Case 31 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1) + (i >> 9 And 1) + _
+                                    (i >> 10 And 1) + (i >> 11 And 1) + (i >> 12 And 1) + (i >> 13 And 1) + (i >> 14 And 1) + _
+                                    (i >> 15 And 1) + (i >> 16 And 1) + (i >> 17 And 1) + (i >> 18 And 1) + (i >> 19 And 1) + _
+                                    (i >> 20 And 1) + (i >> 21 And 1) + (i >> 22 And 1) + (i >> 23 And 1) + (i >> 24 And 1) + _
+                                    (i >> 25 And 1) + (i >> 26 And 1) + (i >> 27 And 1) + (i >> 28 And 1) + (i >> 29 And 1) + _
+                                    (i >> 30 And 1)
+            Case 32 : Return MatchCount <= (i And 1) + (i >> 1 And 1) + (i >> 2 And 1) + (i >> 3 And 1) + (i >> 4 And 1) + _
+                                    (i >> 5 And 1) + (i >> 6 And 1) + (i >> 7 And 1) + (i >> 8 And 1) + (i >> 9 And 1) + _
+                                    (i >> 10 And 1) + (i >> 11 And 1) + (i >> 12 And 1) + (i >> 13 And 1) + (i >> 14 And 1) + _
+                                    (i >> 15 And 1) + (i >> 16 And 1) + (i >> 17 And 1) + (i >> 18 And 1) + (i >> 19 And 1) + _
+                                    (i >> 20 And 1) + (i >> 21 And 1) + (i >> 22 And 1) + (i >> 23 And 1) + (i >> 24 And 1) + _
+                                    (i >> 25 And 1) + (i >> 26 And 1) + (i >> 27 And 1) + (i >> 28 And 1) + (i >> 29 And 1) + _
+                                    (i >> 30 And 1) + (i >> 31 And 1)
         End Select
         Return ret
     End Function
